@@ -69,7 +69,6 @@ Partial Class COMSelect
         'SerialPort1
         '
         Me.SerialPort1.BaudRate = 230400
-        Me.SerialPort1.ParityReplace = CType(255, Byte)
         '
         'Timer1
         '

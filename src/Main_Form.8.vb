@@ -19,7 +19,7 @@ Partial Public Class Main_Form
         GRID_ALL_VISIBLE_SELECT_ALL
     End Enum
 
-    Private Sub DataGridView2_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellValidated
+    Private Sub DataGridView2_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellValidated, DataGridView2.CellEndEdit
 
         On Error GoTo Err_Click
 
@@ -107,7 +107,7 @@ Err_Click:
 
     End Sub
 
-    Private Sub DataGridView1_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+    Private Sub DataGridView1_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
 
         On Error GoTo Err_Click
 

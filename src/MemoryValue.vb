@@ -12,5 +12,6 @@ Module データ
     Public VersionData As String
     Public Special_Version As Boolean
     Public StopSwitchFunction_And_OriginShift(0 To 50) As String
+    Public Receive_Data As String
 
 End Module

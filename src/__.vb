@@ -47,4 +47,48 @@ Module 定数
     Public Const Grid2_Gensokudo_Width As Integer = 17       'DataGridView2(減速度時間(ms)欄)に割り当てる幅
     Public Const Grid2_Tikara_Width As Integer = 17       'DataGridView2(トルク(%)欄)に割り当てる幅
 
+    ' Button_Command codes that M_LOOP_1 runs.
+    Public Const C_Origin As Integer = 0
+    Public Const C_HomeStay0 As Integer = 1
+    Public Const C_HomeStay1 As Integer = 2
+    Public Const C_DataCheck As Integer = 10
+    Public Const C_ErrorHistory As Integer = 11
+    Public Const C_RERRINIT As Integer = 14
+    Public Const C_ParameterDisplay As Integer = 20
+    Public Const C_DataSend As Integer = 21
+    Public Const C_DataWrite As Integer = 22
+    Public Const C_ParameterDataWrite As Integer = 23
+    Public Const C_PointDataCheck As Integer = 24
+    Public Const C_DefoltWrite As Integer = 25
+    Public Const C_ServiceMode As Integer = 26
+    Public Const C_Paramet_Hozon As Integer = 27
+    Public Const C_JyusinClear As Integer = 90
+    Public Const C_IO_Jyusin As Integer = 91
+    Public Const C_CheckSend_debug As Integer = 100
+    Public Const C_timer_start As Integer = 200
+    Public Const C_end As Integer = 400
+    Public Const C_Busy_Get As Integer = 999
+
+    ' Robot numbers (parameter 0) of the models.
+    Public Const RoboNo_IBM2A5x10_018PS As Integer = 100
+    Public Const RoboNo_IBM2A5x10 As Integer = 100
+    Public Const RoboNo_KURNA635D_028PS As Integer = 101
+    Public Const RoboNo_KURNA635DS As Integer = 101
+    Public Const RoboNo_FIRST1_CM50V As Integer = 110
+    Public Const RoboNo_FIRST1_CM50V_D25 As Integer = 111
+    Public Const RoboNo_FIRST1_CM50V_D38 As Integer = 111
+    Public Const RoboNo_KURNA639_C01 As Integer = 120
+    Public Const RoboNo_KURNA639_C02 As Integer = 120
+    Public Const RoboNo_KURNA639_C03 As Integer = 120
+    Public Const RoboNo_KURNA639_C04 As Integer = 120
+    Public Const RoboNo_KURNA639CS As Integer = 120
+    Public Const RoboNo_KURNA639SMT As Integer = 121
+    Public Const RoboNo_KURNA639SMTS As Integer = 121
+
+    ' DataGridView2 (point grid) columns, as PNTItem gives them.
+    Public Const P2_SIZE_Y As Integer = PNTItem.Position
+    Public Const P2_SIZE_B As Integer = PNTItem.Speed
+    Public Const P2_SIZE_T As Integer = PNTItem.Power
+    Public Const P2_EXCI As Integer = PNTItem.Power
+
 End Module
