@@ -150,6 +150,13 @@ Friend Class App
         m.Invoke(target, New Object() {args})
     End Sub
 
+    ''' <summary>Port window: COM1, OK; waits for the main window after the first reads.</summary>
+    Public Sub Connect()
+        Run(Sub() Forms.COMSelect.COM_BOX.SelectedItem = "COM1")
+        Post(Sub() Forms.COMSelect.COM_SET.PerformClick())
+        WaitFor(Function() Forms.Main_Form.Visible, 180)
+    End Sub
+
     ''' <summary>Port window: "Not connected", OK; model window: the model, OK.</summary>
     Public Sub StartOffline(Optional model As String = "100: IBM2A5x10")
         Run(Sub() Forms.COMSelect.COM_BOX.SelectedItem = "Not connected")
@@ -169,6 +176,11 @@ Friend Class App
     ''' would run their FormClosing, which asks to save and then ends the whole process.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' A connected program leaves its loop through code 400, the COM setup request.
+        If Run(Function() Forms.COMSelect.SerialPort1.IsOpen) Then
+            Run(Sub() M2A_T1.データ.Button_Command = M2A_T1.定数.C_end)
+            WaitFor(Function() Not Forms.COMSelect.SerialPort1.IsOpen AndAlso Forms.COMSelect.Visible, 120)
+        End If
         Run(Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     f.Hide()
