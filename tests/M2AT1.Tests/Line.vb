@@ -38,7 +38,7 @@ Friend Class Line
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim stub = Children()
         If stub <> "" Then Process.Start("kill", "-KILL " & stub).WaitForExit()
-        If Not socat.HasExited Then socat.Kill()
+        Process.Start("kill", "-KILL " & socat.Id).WaitForExit()
         socat.WaitForExit()
         File.Delete(Link)
     End Sub
