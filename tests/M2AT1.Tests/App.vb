@@ -150,6 +150,15 @@ Friend Class App
         m.Invoke(target, New Object() {args})
     End Sub
 
+    ''' <summary>
+    ''' Waits until the main window takes commands again: its buttons are enabled and the loop is
+    ''' back to polling, so that a click on the same button is not taken for the job just ended.
+    ''' </summary>
+    Public Sub Idle()
+        WaitFor(Function() Forms.Main_Form.Hei.Enabled AndAlso
+                    (M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get OrElse M2A_T1.データ.Button_Command = M2A_T1.定数.C_timer_start), 120)
+    End Sub
+
     ''' <summary>Port window: COM1, OK; waits for the main window after the first reads.</summary>
     Public Sub Connect()
         Run(Sub() Forms.COMSelect.COM_BOX.SelectedItem = "COM1")

@@ -11,7 +11,7 @@ Public Class UnitCommandTests
     ''' <summary>Clicks, answers the confirmation with Yes and returns the message that ends the job.</summary>
     Private Shared Function Command(app As App, click As Action, question As String, Optional seconds As Integer = 120) As String
         ' The buttons are enabled again once the previous job has ended.
-        app.WaitFor(Function() App.Forms.Main_Form.Hei.Enabled)
+        app.Idle()
         app.Post(click)
         Assert.Equal(question, app.Dialog("Yes"))
         Return app.Dialog("OK", seconds)
@@ -22,7 +22,7 @@ Public Class UnitCommandTests
         Using line As New Line(), app As New App()
             app.Connect()
             Assert.Equal("Point move is completed.", Command(app, Sub() App.Forms.Main_Form.MOVP1.PerformClick(), "Start moving to point P1?"))
-            app.WaitFor(Function() App.Forms.Main_Form.Hei.Enabled)
+            app.Idle()
             app.Post(Sub() App.Forms.Main_Form.ORG.PerformClick())
             Assert.Equal("Return to Origin?", app.Dialog("No"))
             app.Run(Sub() App.Forms.Main_Form.NOW_POS.Text = "")
@@ -192,7 +192,7 @@ Public Class UnitCommandTests
     End Sub
 
     Private Shared Sub Press(app As App, button As Func(Of Button))
-        app.WaitFor(Function() App.Forms.Main_Form.Hei.Enabled)
+        app.Idle()
         app.Post(Sub()
                      Dim args = New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
                      App.Raise(button(), "OnMouseDown", args)

@@ -1,0 +1,149 @@
+''' <summary>Jobs 22, 26, 27 and 28: closing, continuous operation, free command and COM setup.</summary>
+Public Class ExtendedModeTests
+
+    ''' <summary>Port window with Shift+Ctrl on OK, then COM1.</summary>
+    Private Shared Sub ConnectExtended(app As App)
+        app.Run(Sub() App.Raise(App.Forms.COMSelect.COM_SET, "OnKeyDown", New KeyEventArgs(Keys.ShiftKey Or Keys.Shift Or Keys.Control)))
+        app.Connect()
+        Assert.True(app.Run(Function() App.Forms.Main_Form.Freedom.Visible And App.Forms.Main_Form.ContinuousOperationToolStripMenuItem.Visible))
+    End Sub
+
+    Private Shared Sub OpenContinuousOperation(app As App)
+        app.Idle()
+        app.Post(Sub() App.Forms.Main_Form.ContinuousOperationToolStripMenuItem.PerformClick())
+        app.WaitFor(Function() App.Forms.ContinuousOperation.Visible AndAlso Not App.Forms.Main_Form.Visible)
+    End Sub
+
+    Public Shared Sub CloseFromTheFileMenu()
+        Using app As New App()
+            app.StartOffline()
+            app.Post(Sub() App.Forms.Main_Form.CloseToolStripMenuItem.PerformClick())
+            Console.WriteLine(app.Dialog("No"))
+            Threading.Thread.Sleep(30000)
+        End Using
+    End Sub
+
+    Public Shared Sub CloseTheConnectedMainWindow()
+        Using line As New Line(), app As New App()
+            app.Connect()
+            app.Idle()
+            app.Post(Sub() App.Forms.Main_Form.Close())
+            Console.WriteLine(app.Dialog("No"))
+            Threading.Thread.Sleep(60000)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAsksToSaveThenEndsTheProgram()
+        Assert.Equal("Save the data?" & vbLf, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseFromTheFileMenu)))
+        Assert.Equal("Save the data?" & vbLf, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseTheConnectedMainWindow)))
+    End Sub
+
+    <Fact>
+    Public Sub ContinuousOperationAlternatesThePoints()
+        Using line As New Line(), app As New App()
+            ConnectExtended(app)
+            OpenContinuousOperation(app)
+            app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "")
+            app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
+            Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
+            app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "3000")
+            app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
+            Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
+            app.WaitFor(Function() App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK"), 60)
+            app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
+            app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
+            app.Run(Sub() App.Forms.Main_Form.NOW_POS.Text = "")
+            app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text <> "", 60)
+            Assert.StartsWith("10.0" & vbCrLf, app.Run(Function() App.Forms.Main_Form.NOW_POS.Text))
+            app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContinuousOperationEndsWithNoReply()
+        Using line As New Line(), app As New App()
+            ConnectExtended(app)
+            OpenContinuousOperation(app)
+            line.Silence()
+            app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "10")
+            app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
+            Assert.Equal("No reply, and terminates operation.", app.Dialog("OK", 240))
+            Assert.Equal("Start operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
+        End Using
+    End Sub
+
+    Public Shared Sub ReturnThenCloseContinuousOperation()
+        Using line As New Line(), app As New App()
+            ConnectExtended(app)
+            OpenContinuousOperation(app)
+            app.Post(Sub() App.Forms.ContinuousOperation.ReturnToolStripMenuItem.PerformClick())
+            app.WaitFor(Function() App.Forms.Main_Form.Visible AndAlso Not App.Forms.ContinuousOperation.Visible)
+            app.Run(Sub() App.Forms.Main_Form.NOW_POS.Text = "")
+            app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text <> "", 60)
+            Console.WriteLine("polling")
+            OpenContinuousOperation(app)
+            app.Post(Sub() App.Forms.ContinuousOperation.Close())
+            Threading.Thread.Sleep(30000)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContinuousOperationReturnsToPollingAndClosingItEndsTheProgram()
+        Assert.Equal("polling" & vbLf, Child.Run(NameOf(ExtendedModeTests), NameOf(ReturnThenCloseContinuousOperation)))
+    End Sub
+
+    <Fact>
+    Public Sub FreeCommandGoesOutWithItsAddress()
+        Using line As New Line(), app As New App()
+            ConnectExtended(app)
+            app.Idle()
+            app.Run(Sub()
+                        App.Forms.Main_Form.Freedom.Text = "@?Ver"
+                        App.Forms.Main_Form.ADRS.Text = "0"
+                        App.Raise(App.Forms.Main_Form.Freedom, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    End Sub)
+            app.WaitFor(Function() App.Forms.Main_Form.ReceiveData.Text.StartsWith("@?Ver") AndAlso App.Forms.Main_Form.ReceiveData.Text.Contains("OK"), 60)
+            Assert.StartsWith("@?Ver" & vbCrLf & "2.10" & vbCrLf, app.Run(Function() App.Forms.Main_Form.ReceiveData.Text))
+
+            ' The next status poll shows that the free command has ended.
+            app.WaitFor(Function() App.Forms.Main_Form.ReceiveData.Text.StartsWith("@?POS"), 60)
+            app.Run(Sub()
+                        App.Forms.Main_Form.ADRS.Text = "5"
+                        App.Forms.Main_Form.Freedom.Text = "@?Ver"
+                        App.Forms.Main_Form.COMMAND_S.PerformClick()
+                    End Sub)
+            ' The unit (address 0) leaves a frame to address 5 unanswered.
+            app.WaitFor(Function() App.Forms.Main_Form.ReceiveData.Text.StartsWith("@?Ver" & vbCrLf), 60)
+            For i = 1 To 40
+                Dim text = app.Run(Function() App.Forms.Main_Form.ReceiveData.Text)
+                If text.StartsWith("@?Ver") Then Assert.DoesNotContain("2.10", text)
+                Threading.Thread.Sleep(100)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComSetupClosesThePortAndConnectsAgain()
+        Using line As New Line(), app As New App()
+            app.Connect()
+            app.Idle()
+            app.Post(Sub() App.Forms.Main_Form.COM_SETTEI.PerformClick())
+            app.WaitFor(Function() App.Forms.COMSelect.Visible AndAlso Not App.Forms.Main_Form.Visible, 60)
+            Assert.False(app.Run(Function() App.Forms.COMSelect.SerialPort1.IsOpen))
+            Assert.Equal("COM1|Not connected", app.Run(Function() String.Join("|", App.Forms.COMSelect.COM_BOX.Items.Cast(Of Object))))
+            app.Connect()
+            Assert.Equal("COM1", app.Run(Function() App.Forms.Main_Form.COM_Hyouji.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComSetupOfflineShowsThePortWindow()
+        Using app As New App()
+            app.StartOffline()
+            app.Post(Sub() App.Forms.Main_Form.COM_SETTEI.PerformClick())
+            app.WaitFor(Function() App.Forms.COMSelect.Visible AndAlso Not App.Forms.Main_Form.Visible)
+            Assert.Equal("Not connected", app.Run(Function() String.Join("|", App.Forms.COMSelect.COM_BOX.Items.Cast(Of Object))))
+        End Using
+    End Sub
+End Class
