@@ -48,14 +48,15 @@ Public Class ExtendedModeTests
             app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
             Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "3000")
+            ' The main window's loop goes on polling behind this window; start between its polls.
+            app.WaitFor(Function() M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get)
             app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
             Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
             app.WaitFor(Function() App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK"), 60)
             app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
             app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
-            app.Run(Sub() App.Forms.Main_Form.NOW_POS.Text = "")
-            app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text <> "", 60)
-            Assert.StartsWith("10.0" & vbCrLf, app.Run(Function() App.Forms.Main_Form.NOW_POS.Text))
+            ' The status poll then shows where the stand-in went.
+            app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text.StartsWith("10.0" & vbCrLf), 60)
             app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
         End Using
     End Sub
