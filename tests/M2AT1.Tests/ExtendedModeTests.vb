@@ -48,7 +48,8 @@ Public Class ExtendedModeTests
             app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
             Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "3000")
-            ' The main window's loop goes on polling behind this window; start between its polls.
+            ' The main window's loop goes on polling behind this window; start right after a poll.
+            app.WaitFor(Function() M2A_T1.データ.Button_Command = M2A_T1.定数.C_timer_start)
             app.WaitFor(Function() M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get)
             app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
             Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
