@@ -74,7 +74,8 @@ Friend Class App
     Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
         Dim limit = DateTime.Now.AddSeconds(seconds)
         Do Until Run(condition)
-            If DateTime.Now > limit Then Throw New TimeoutException("Waited in vain.")
+            If DateTime.Now > limit Then Throw New TimeoutException("Waited in vain; windows open: " &
+                Run(Function() String.Join(" | ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(AddressOf MessageOf))))
             Thread.Sleep(100)
         Loop
     End Sub
@@ -188,7 +189,13 @@ Friend Class App
         ' A connected program leaves its loop through code 400, the COM setup request.
         If Run(Function() Forms.COMSelect.SerialPort1.IsOpen) Then
             Run(Sub() M2A_T1.データ.Button_Command = M2A_T1.定数.C_end)
-            WaitFor(Function() Not Forms.COMSelect.SerialPort1.IsOpen AndAlso Forms.COMSelect.Visible, 120)
+            WaitFor(Function()
+                        ' A message left open by a failed test would hold the loop.
+                        Dim f = OpenDialog()
+                        Dim b = If(f Is Nothing, Nothing, FindControl(Of Button)(f))
+                        If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
+                        Return Not Forms.COMSelect.SerialPort1.IsOpen AndAlso Forms.COMSelect.Visible
+                    End Function, 120)
         End If
         Run(Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()

@@ -48,19 +48,25 @@ Public Class ExtendedModeTests
             app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
             Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "3000")
-            ' The main window's loop goes on polling behind this window; start right after a poll.
-            app.WaitFor(Function() M2A_T1.データ.Button_Command = M2A_T1.定数.C_timer_start)
-            app.WaitFor(Function() M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get)
-            app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
+            ' The main window's loop goes on polling behind this window. The click is queued while
+            ' that loop holds no status request, and runs before the loop goes on.
+            app.WaitFor(Function() ClickWhen(M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get))
             Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
-            app.WaitFor(Function() App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK"), 60)
-            app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
+            ' Stop during the wait after the first move.
+            app.WaitFor(Function() ClickWhen(App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK")), 60)
             app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
             ' The status poll then shows where the stand-in went.
             app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text.StartsWith("10.0" & vbCrLf), 60)
             app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
         End Using
     End Sub
+
+    ''' <summary>On the UI thread: queues a click on Start/Stop if the condition holds.</summary>
+    Private Shared Function ClickWhen(condition As Boolean) As Boolean
+        Dim button = App.Forms.ContinuousOperation.Renzoku_button
+        If condition Then button.BeginInvoke(New Action(AddressOf button.PerformClick))
+        Return condition
+    End Function
 
     <Fact>
     Public Sub ContinuousOperationEndsWithNoReply()
@@ -71,7 +77,7 @@ Public Class ExtendedModeTests
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "10")
             app.Post(Sub() App.Forms.ContinuousOperation.Renzoku_button.PerformClick())
             Assert.Equal("No reply, and terminates operation.", app.Dialog("OK", 240))
-            Assert.Equal("Start operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
+            app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
         End Using
     End Sub
 
