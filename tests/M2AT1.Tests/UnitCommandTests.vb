@@ -65,7 +65,7 @@ Public Class UnitCommandTests
             app.Connect()
             Dim message = Command(app, Sub() App.Forms.Main_Form.Ver.PerformClick(), "Obtain Ver. information?")
             Assert.StartsWith("Receiving completed.", message)
-            Assert.Contains("Support software version: Ver.1.0.0", message)
+            Assert.Contains("Support software version: Ver.1.0.0" & vbCrLf, message)
             Assert.Contains("Controller version: Ver.3.05", message)
         End Using
     End Sub
