@@ -47,6 +47,8 @@ Public Class ExtendedModeTests
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "")
             app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
             Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
+            ' The handler puts 1 in the box once the message has returned; 3000 goes in after that.
+            app.WaitFor(Function() App.Forms.ContinuousOperation.TextBox1.Text = "1")
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "3000")
             ' The main window's loop goes on polling behind this window. The click is queued while
             ' that loop holds no status request, and runs before the loop goes on.
@@ -57,7 +59,6 @@ Public Class ExtendedModeTests
             app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
             ' The status poll then shows where the stand-in went.
             app.WaitFor(Function() App.Forms.Main_Form.NOW_POS.Text.StartsWith("10.0" & vbCrLf), 60)
-            app.WaitFor(Function() App.Forms.ContinuousOperation.Renzoku_button.Text = "Start operation")
         End Using
     End Sub
 
