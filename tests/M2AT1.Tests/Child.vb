@@ -26,7 +26,7 @@ Module Child
             If Not process.WaitForExit(300000) Then process.Kill()
             process.WaitForExit()
             ' A stand-in that the scenario started outlives the ended process.
-            System.Diagnostics.Process.Start("pkill", "-KILL -f " & IO.Path.Combine(folder, "Controller.exe")).WaitForExit()
+            System.Diagnostics.Process.Start("pkill", "-KILL -f " & Line.StandIn).WaitForExit()
             System.Diagnostics.Process.Start("pkill", "-KILL -f ""socat pty,link=" & folder & """").WaitForExit()
             IO.File.Delete(IO.Path.Combine(folder, "COM1"))
             output.Wait(10000)

@@ -11,10 +11,11 @@ Friend Class Line
 
     Private ReadOnly socat As Process
     Private Shared ReadOnly Link As String = Path.Combine(Environment.CurrentDirectory, "COM1")
+    ''' <summary>The stand-in's program, beside the test assembly.</summary>
+    Friend Shared ReadOnly StandIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controller.exe")
 
     Public Sub New(Optional version As String = "2.10", Optional model As Integer = 100)
-        Dim stub = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controller.exe")
-        socat = Process.Start(New ProcessStartInfo("socat", "pty,link=" & Link & ",raw,echo=0 ""EXEC:mono " & stub & " " & version & " " & model & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        socat = Process.Start(New ProcessStartInfo("socat", "pty,link=" & Link & ",raw,echo=0 ""EXEC:mono " & StandIn & " " & version & " " & model & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim limit = DateTime.Now.AddSeconds(20)
         Do Until File.Exists(Link) AndAlso Children() <> ""
             If DateTime.Now > limit Then Throw New TimeoutException("The stand-in did not start.")
