@@ -43,21 +43,28 @@ Module Controller
             Dim b = input.ReadByte()
             If b < 0 Then Exit Do
             frame.Add(CByte(b))
-            ' Resynchronise on the three header bytes.
-            If frame.Count <= 3 AndAlso b <> &HFF Then frame.Clear() : Continue Do
-            If frame.Count < 5 OrElse frame.Count < 7 + frame(4) Then Continue Do
-            Dim length = frame(4)
-            Dim text = System.Text.Encoding.ASCII.GetString(frame.ToArray(), 5, length)
-            Dim target = frame(3)
-            Dim ended = frame(5 + length) = 64 AndAlso frame(6 + length) = 64
-            frame.Clear()
-            If Not ended OrElse (target <> Address AndAlso target <> 255) Then Continue Do
-            If text = "#" Then
-                If target = Address Then Answer(output)
-            Else
-                Execute(text)
-                If target = 255 Then Replies.Clear()
-            End If
+            Do While frame.Count > 0
+                ' A frame has gone wrong when one of its first three bytes is not FF, its length is
+                ' over 44 or it does not end in '@' '@': drop its first byte only, and look for the
+                ' three header bytes again in the bytes still held.
+                Dim wrong = frame.Count >= 5 AndAlso frame(4) > 44
+                For i = 0 To Math.Min(frame.Count, 3) - 1
+                    If frame(i) <> &HFF Then wrong = True
+                Next
+                If Not wrong AndAlso (frame.Count < 5 OrElse frame.Count < 7 + frame(4)) Then Exit Do
+                If wrong OrElse frame(5 + frame(4)) <> 64 OrElse frame(6 + frame(4)) <> 64 Then frame.RemoveAt(0) : Continue Do
+                Dim length = frame(4)
+                Dim text = System.Text.Encoding.ASCII.GetString(frame.ToArray(), 5, length)
+                Dim target = frame(3)
+                frame.RemoveRange(0, 7 + length)
+                If target <> Address AndAlso target <> 255 Then Continue Do
+                If text = "#" Then
+                    If target = Address Then Answer(output)
+                Else
+                    Execute(text)
+                    If target = 255 Then Replies.Clear()
+                End If
+            Loop
         Loop
     End Sub
 
