@@ -9,6 +9,8 @@ Public Class ContinuousOperation
     ''' </summary>
     Dim outou As Boolean
     Dim rouhi As Integer
+    ''' <summary>True while a run's loop is going, so a click inside it starts no second run.</summary>
+    Dim unten As Boolean
 
     '起動ボタンをクリック------------------------------------------------------------------
     Private Sub Renzoku_button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Renzoku_button.Click
@@ -27,7 +29,8 @@ Public Class ContinuousOperation
         Timer1.Interval = Int(TextBox1.Text)
 
         ' A second click re-enters this handler through DoEvents in the running loop. It only
-        ' flips the caption back and returns, and the first call then ends after its current wait.
+        ' flips the caption and returns, and the first call follows the caption at its next check:
+        ' it ends after its current wait, or goes on if Start was clicked again before then.
         If Renzoku_button.Text = "Start operation" Then
             Renzoku_button.Text = "Stop operation"
             My.Application.DoEvents()
@@ -36,6 +39,8 @@ Public Class ContinuousOperation
             My.Application.DoEvents()
         End If
 
+        If unten Then Exit Sub
+        unten = True
         Do While Not Renzoku_button.Text = "Start operation"
             ' This is cleared each cycle so the NG and STOP search in jusin_kaisuu_hyouji sees
             ' only this cycle's replies.
@@ -61,6 +66,7 @@ Public Class ContinuousOperation
             ' run without the wait.
             If outou = False Then
                 My.Application.DoEvents()
+                unten = False
                 Exit Sub
             Else
                 My.Application.DoEvents()
@@ -72,6 +78,7 @@ Public Class ContinuousOperation
                 My.Application.DoEvents()
             Loop
         Loop
+        unten = False
 
         Exit Sub
 Err_Handler:
@@ -286,8 +293,9 @@ Err_Handler:
             Exit Sub
         End If
 
-        ' Bytes are stored from index 0. More than 256 waiting bytes overrun RendData and go to
-        ' Err_Handler.
+        ' Bytes are stored from index 0, over a cleared buffer, so a shorter reply shows no bytes of an
+        ' older one. More than 256 waiting bytes overrun RendData and go to Err_Handler.
+        Array.Clear(RendData, 0, RendData.Length)
         For jusin = 0 To jushin_total - 1
             COMSelect.SerialPort1.Read(RendData, jusin, 1)                                          '応答文字列を順次受信
         Next
@@ -298,6 +306,7 @@ Err_Handler:
         MsgBox("Error.", vbCritical, "Error")
 
         outou = False
+        Renzoku_button.Text = "Start operation"
     End Sub
 
     '元の画面に戻る
@@ -348,7 +357,7 @@ Err_Handler:
         End If
 
         '入力されていないとき
-        If TextBox1.Text = "" Then
+        If TextBox1.Text = "" And Not ("0" <= c AndAlso c <= "9") Then
             MsgBox("Blank is not allowed.", vbCritical, "Timer")
             TextBox1.Text = 1
             '先頭が0の時

@@ -183,6 +183,7 @@ Error_Handler:
             Exit Sub
         End If
 
+        Array.Clear(RendData, 0, RendData.Length)
         For j = 0 To i - 1
             If COMSelect.SerialPort1.IsOpen Then
                 COMSelect.SerialPort1.Read(RendData, j, 1)
@@ -360,8 +361,10 @@ Error_Handler:
             Exit Sub
         End If
 
-        ' Reads exactly the count seen above into RendData, starting at index 0. Bytes that arrive
-        ' later stay in the port buffer for the next read.
+        ' Reads exactly the count seen above into RendData, starting at index 0, over a cleared
+        ' buffer, so a shorter reply shows no bytes of an older one. Bytes that arrive later stay in
+        ' the port buffer for the next read.
+        Array.Clear(RendData, 0, RendData.Length)
         For j = 0 To i - 1
             If COMSelect.SerialPort1.IsOpen Then
                 COMSelect.SerialPort1.Read(RendData, j, 1)

@@ -152,6 +152,8 @@ BTN_SET_ERR:
         Exit Sub
 BTN_SET_ERR:
 
+        ' A read error leaves file number 1 open; it is closed so the next Open or Save can use it.
+        FileClose(1)
         MsgBox("File may be opened, check the file.", MsgBoxStyle.Critical, "Open")
     End Sub
     Private Sub Data_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Data_Save.Click, SaveToolStripMenuItem.Click
@@ -313,9 +315,12 @@ SAIAKU:
         Select Case MsgBox_ans
             Case MsgBoxResult.Yes
                 Return_Value = Data_Save_Function(sender, e)
-                ' Cancelling the save dialog asks the question again. A save error (2) still lets
-                ' the form close.
-                If Return_Value = 0 Then
+                ' Cancelling the save dialog asks the question again, and so does a save error (2)
+                ' after its message.
+                If Return_Value = 2 Then
+                    MsgBox("File may be opened, check the file.", MsgBoxStyle.Critical, "Save")
+                End If
+                If Return_Value <> 1 Then
                     GoTo SAIAKU
                 End If
             Case MsgBoxResult.No
@@ -514,6 +519,12 @@ kaihei_ERR:
         Return 1
         Exit Function
 BTN_SET_ERR:
+        ' A failed write leaves file number 1 open. Its first close can fail again on the data still
+        ' held, so errors are passed over here and the second close releases the number.
+        On Error GoTo -1
+        On Error Resume Next
+        FileClose(1)
+        FileClose(1)
         Return 2
         Exit Function
     End Function
@@ -526,9 +537,12 @@ SAIAKU:
         Select Case MsgBox_ans
             Case MsgBoxResult.Yes
                 Return_Value = Data_Save_Function(sender, e)
-                ' Cancelling the save dialog asks the question again. A save error (2) still goes
-                ' on to End.
-                If Return_Value = 0 Then
+                ' Cancelling the save dialog asks the question again, and so does a save error (2)
+                ' after its message.
+                If Return_Value = 2 Then
+                    MsgBox("File may be opened, check the file.", MsgBoxStyle.Critical, "Save")
+                End If
+                If Return_Value <> 1 Then
                     GoTo SAIAKU
                 End If
             Case MsgBoxResult.No

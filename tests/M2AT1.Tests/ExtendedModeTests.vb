@@ -14,11 +14,24 @@ Public Class ExtendedModeTests
         app.WaitFor(Function() App.Forms.ContinuousOperation.Visible AndAlso Not App.Forms.Main_Form.Visible)
     End Sub
 
+    ''' <summary>
+    ''' Answers the save question with Yes and a file that can't be written (a folder has its name),
+    ''' then, asked again, with No; prints each message.
+    ''' </summary>
+    Private Shared Sub SaveFailsThenNo(app As App)
+        Dim folder = FileTests.Folder()
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "points.csv"))
+        Console.WriteLine(app.Dialog("Yes"))
+        app.FileDialog(Function() App.Forms.Main_Form.SaveFileDialog1, IO.Path.Combine(folder, "points"))
+        Console.WriteLine(app.Dialog("OK"))
+        Console.WriteLine(app.Dialog("No"))
+    End Sub
+
     Public Shared Sub CloseFromTheFileMenu()
         Using app As New App()
             app.StartOffline()
             app.Post(Sub() App.Forms.Main_Form.CloseToolStripMenuItem.PerformClick())
-            Console.WriteLine(app.Dialog("No"))
+            SaveFailsThenNo(app)
             Threading.Thread.Sleep(30000)
         End Using
     End Sub
@@ -28,15 +41,16 @@ Public Class ExtendedModeTests
             app.Connect()
             app.Idle()
             app.Post(Sub() App.Forms.Main_Form.Close())
-            Console.WriteLine(app.Dialog("No"))
+            SaveFailsThenNo(app)
             Threading.Thread.Sleep(60000)
         End Using
     End Sub
 
     <Fact>
     Public Sub ClosingAsksToSaveThenEndsTheProgram()
-        Assert.Equal("Save the data?" & vbLf, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseFromTheFileMenu)))
-        Assert.Equal("Save the data?" & vbLf, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseTheConnectedMainWindow)))
+        Const Asked = "Save the data?" & vbLf & "File may be opened, check the file." & vbLf & "Save the data?" & vbLf
+        Assert.Equal(Asked, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseFromTheFileMenu)))
+        Assert.Equal(Asked, Child.Run(NameOf(ExtendedModeTests), NameOf(CloseTheConnectedMainWindow)))
     End Sub
 
     <Fact>
@@ -45,7 +59,10 @@ Public Class ExtendedModeTests
             ConnectExtended(app)
             OpenContinuousOperation(app)
             app.Run(Sub() App.Forms.ContinuousOperation.TextBox1.Text = "")
-            app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c)))
+            ' A digit typed into the empty box fills it: no message, and nothing is put in its place.
+            app.Finish(app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs("5"c))), 10)
+            Assert.Equal("", app.Run(Function() App.Forms.ContinuousOperation.TextBox1.Text))
+            app.Post(Sub() App.Raise(App.Forms.ContinuousOperation.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(8))))
             Assert.Equal("Blank is not allowed.", app.Dialog("OK"))
             ' The handler puts 1 in the box once the message has returned; 3000 goes in after that.
             app.WaitFor(Function() App.Forms.ContinuousOperation.TextBox1.Text = "1")
@@ -53,6 +70,14 @@ Public Class ExtendedModeTests
             ' The main window's loop goes on polling behind this window. The click is queued while
             ' that loop holds no status request, and runs before the loop goes on.
             app.WaitFor(Function() ClickWhen(M2A_T1.データ.Button_Command = M2A_T1.定数.C_Busy_Get))
+            Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
+            ' Stop and Start again before the run's next check: the run goes on, and the second
+            ' click starts no run inside it.
+            app.WaitFor(Function() App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK"), 60)
+            app.Finish(app.Post(Sub()
+                                    App.Forms.ContinuousOperation.Renzoku_button.PerformClick()
+                                    App.Forms.ContinuousOperation.Renzoku_button.PerformClick()
+                                End Sub), 10)
             Assert.Equal("Stop operation", app.Run(Function() App.Forms.ContinuousOperation.Renzoku_button.Text))
             ' Stop during the wait after the first move.
             app.WaitFor(Function() ClickWhen(App.Forms.ContinuousOperation.RepliedData.Text.StartsWith("OK")), 60)

@@ -3,7 +3,7 @@ Imports System.IO
 ''' <summary>Jobs 19 to 21: New, Save and Open, offline.</summary>
 Public Class FileTests
 
-    Private Shared Function Folder() As String
+    Friend Shared Function Folder() As String
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "m2at1-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(path)
         Return path
@@ -75,6 +75,16 @@ Public Class FileTests
             app.FileDialog(Function() App.Forms.Main_Form.OpenFileDialog1, file)
             Assert.Equal("Can't be opened.", app.Dialog("OK"))
             Assert.Equal("D", app.Cell(Function() App.Forms.Main_Form.DataGridView2, 1, 0))
+
+            ' An empty file fails while it is read; the next Open can still open its file.
+            Dim empty = Path.Combine(Folder(), "empty.csv")
+            IO.File.WriteAllText(empty, "")
+            For Each name In {empty, file}
+                app.Post(Sub() App.Forms.Main_Form.Data_Open.PerformClick())
+                Assert.Equal("Save the data?", app.Dialog("No"))
+                app.FileDialog(Function() App.Forms.Main_Form.OpenFileDialog1, name)
+                Assert.Equal(If(name = empty, "File may be opened, check the file.", "Can't be opened."), app.Dialog("OK"))
+            Next
         End Using
     End Sub
 End Class
