@@ -57,7 +57,7 @@ ERROR_RETURN:
                     Bar_End()
                     tuusin_Data_jusin(Button_Command)
 
-                Case C_DataCheck
+                Case C_VersionCheck
                     Retry_Counter = tuusin_kakunin(Button_Command)
                     If Retry_Counter = 1 Then GoTo Error_End
                     jusin_kaisuu_hyoujinashi_Saisyo()
@@ -81,7 +81,7 @@ ERROR_RETURN:
                     jusin_kaisuu_hyouji(1, 8, "Initializing error history", True)
                     tuusin_Data_jusin(Button_Command)
 
-                Case C_ParameterDisplay
+                Case C_PointReceive
                     ' In the first-transmit sequence this is skipped. The check and the robot No.
                     ' read are left to the other steps of that sequence.
                     If FirstTransmit.Visible = False Then
@@ -124,7 +124,7 @@ ERROR_RETURN:
                     Loop Until P_Address1 > 1
                     Bar_End()
                     If FirstTransmit.Visible = False Then tuusin_Data_jusin(Button_Command)
-                Case C_DataSend
+                Case C_ParameterReceive
                     If FirstTransmit.Visible = False Then
                         Retry_Counter = tuusin_kakunin(Button_Command)
                         If Retry_Counter = 1 Then GoTo Error_End
@@ -173,7 +173,7 @@ Trans1_2_AddOff:
                         If FirstTransmit.Visible = False Then tuusin_Data_jusin(Button_Command)
                     End If
 
-                Case C_DataWrite
+                Case C_PointDataWrite
                     On Error GoTo ERROR_Happen
                     Retry_Counter = tuusin_kakunin(Button_Command)
                     If Retry_Counter = 1 Then GoTo Error_End
@@ -354,7 +354,7 @@ Parameter_Write_OK:
                     Bar_End()
                     tuusin_Data_jusin(Button_Command)
 
-                Case C_PointDataCheck
+                Case C_PointInitialize
                     Retry_Counter = tuusin_kakunin(Button_Command)
                     If Retry_Counter = 1 Then GoTo Error_End
 
@@ -369,7 +369,7 @@ Parameter_Write_OK:
                     Bar_End()
                     tuusin_Data_jusin(Button_Command)
 
-                Case C_DefoltWrite, C_ServiceMode
+                Case C_DefoltWrite, C_DefoltWrite_Menu
                     Retry_Counter = tuusin_kakunin(Button_Command)
                     If Retry_Counter = 1 Then GoTo Error_End
                     Bar_Start()
@@ -387,7 +387,7 @@ Parameter_Write_OK:
                             ' The first three characters are the robot number. For example, "100:
                             ' IBM2A5x10" gives 100.
                             kaisuu = Mid(PRM0_Text.Text, 1, 3)
-                        Case C_ServiceMode
+                        Case C_DefoltWrite_Menu
                             kaisuu = INIT_PRM_Menu
                     End Select
                     jusin_kaisuu_hyoujinashi_Saisyo()
@@ -494,7 +494,7 @@ Parameter_Write_OK:
                     Bar_End()
                     tuusin_Data_jusin(Button_Command)
 
-                Case C_JyusinClear
+                Case C_POS_Jyusin
                     jusin_kaisuu_hyoujinashi_Saisyo()
                     command_sousin("@?POS")
                     jusin_kaisuu_hyouji(2, 8, "Displaying current position", True)
@@ -599,7 +599,7 @@ Error_End:
 
             ' Success ends the first-transmit dialog and returns to the main form. Setting
             ' C_Busy_Get here keeps the failure branch below from running on the same pass.
-            If Button_Command = C_DataSend Then
+            If Button_Command = C_ParameterReceive Then
                 If outou = True Then
                     If FirstTransmit.Visible = True Then
                         FirstTransmit.Hide()
@@ -614,7 +614,7 @@ Error_End:
             End If
             ' With no reply, the dialog stays open with GroupBox1 shown instead of Label1, and the
             ' sequence stops.
-            If Button_Command = C_DataSend Then
+            If Button_Command = C_ParameterReceive Then
                 If outou = False Then
                     If FirstTransmit.Visible = True Then
                         FirstTransmit.ComboBox1.Text = "100: IBM2A5x10"
@@ -626,12 +626,12 @@ Error_End:
                 End If
             End If
 
-            ' In the first-transmit sequence, a finished parameter display moves straight on to
-            ' C_DataSend on the next pass. This works only because the Busy_Judge step above
+            ' In the first-transmit sequence, a finished point read moves straight on to
+            ' C_ParameterReceive on the next pass. This works only because the Busy_Judge step above
             ' leaves Button_Command alone while FirstTransmit is visible.
-            If Button_Command = C_ParameterDisplay Then
+            If Button_Command = C_PointReceive Then
                 If FirstTransmit.Visible = True Then
-                    Button_Command = C_DataSend
+                    Button_Command = C_ParameterReceive
                     Application.DoEvents()
                 End If
             End If
