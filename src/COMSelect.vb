@@ -129,7 +129,7 @@ Public Class COMSelect
 
         Timer1.Enabled = False
 
-        Button_Command = 20
+        Button_Command = C_PointReceive
 
         ' Special_Version must be set by the key combination before OK is clicked, because the
         ' layout is fixed here.

@@ -311,7 +311,7 @@ Err_Handler:
 
     '元の画面に戻る
     Private Sub ReturnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReturnToolStripMenuItem.Click
-        Button_Command = 999
+        Button_Command = C_Busy_Get
         Main_Form.Timer3.Enabled = True
         My.Application.DoEvents()
 

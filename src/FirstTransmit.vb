@@ -32,7 +32,7 @@ Public Class FirstTransmit
             GroupBox1.Visible = False
             Label1.Visible = True
             Button1.Visible = False
-            Button_Command = 20
+            Button_Command = C_PointReceive
         End If
     End Sub
 End Class

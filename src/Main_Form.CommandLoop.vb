@@ -263,17 +263,17 @@ Trans1_2_AddOff:
                         Dim Max_Pulse As Integer
                         Select Case Check_RoboNo
                             Case RoboNo_IBM2A5x10_018PS, RoboNo_IBM2A5x10
-                                Max_Pulse = 50
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_100
                             Case RoboNo_KURNA635D_028PS, RoboNo_KURNA635DS
-                                Max_Pulse = 100
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_101
                             Case RoboNo_FIRST1_CM50V
-                                Max_Pulse = 100
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_110
                             Case RoboNo_FIRST1_CM50V_D25, RoboNo_FIRST1_CM50V_D38
-                                Max_Pulse = 150
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_111
                             Case RoboNo_KURNA639_C01, RoboNo_KURNA639_C02, RoboNo_KURNA639_C03, RoboNo_KURNA639_C04, RoboNo_KURNA639CS
-                                Max_Pulse = 160
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_120
                             Case RoboNo_KURNA639SMT, RoboNo_KURNA639SMTS
-                                Max_Pulse = 240
+                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_121
                             ' Robot numbers not listed get the smallest limit, 50.
                             Case Else
                                 Max_Pulse = 50

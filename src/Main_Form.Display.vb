@@ -337,20 +337,20 @@ Err_Click:
     Private Sub Main_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Widths are percentages of Grid1_Maxsize; with 500, column 2 gets 150. Fractions are
         ' rounded to the nearest integer on assignment.
-        DataGridView1.Columns(0).Width = Grid1_Maxsize * 8 / 100
-        DataGridView1.Columns(1).Width = Grid1_Maxsize * 10 / 100
-        DataGridView1.Columns(2).Width = Grid1_Maxsize * 30 / 100
-        DataGridView1.Columns(3).Width = Grid1_Maxsize * 15 / 100
-        DataGridView1.Columns(4).Width = Grid1_Maxsize * 11 / 100
-        DataGridView1.Columns(5).Width = Grid1_Maxsize * 36 / 100
+        DataGridView1.Columns(0).Width = Grid1_Maxsize * Grid1_No_Width / 100
+        DataGridView1.Columns(1).Width = Grid1_Maxsize * Grid1_Atai_Width / 100
+        DataGridView1.Columns(2).Width = Grid1_Maxsize * Grid1_Hanni_Width / 100
+        DataGridView1.Columns(3).Width = Grid1_Maxsize * Grid1_Tanni_Width / 100
+        DataGridView1.Columns(4).Width = Grid1_Maxsize * Grid1_Syokiti_Width / 100
+        DataGridView1.Columns(5).Width = Grid1_Maxsize * Grid1_Comment_Width / 100
 
-        DataGridView2.Columns(0).Width = Grid2_Maxsize * 8 / 100
-        DataGridView2.Columns(1).Width = Grid2_Maxsize * 20 / 100
-        DataGridView2.Columns(2).Width = Grid2_Maxsize * 17 / 100
-        DataGridView2.Columns(3).Width = Grid2_Maxsize * 17 / 100
-        DataGridView2.Columns(4).Width = Grid2_Maxsize * 17 / 100
-        DataGridView2.Columns(5).Width = Grid2_Maxsize * 17 / 100
-        DataGridView2.Columns(6).Width = Grid2_Maxsize * 17 / 100
+        DataGridView2.Columns(0).Width = Grid2_Maxsize * Grid2_No_Width / 100
+        DataGridView2.Columns(1).Width = Grid2_Maxsize * Grid2_Mode_Width / 100
+        DataGridView2.Columns(2).Width = Grid2_Maxsize * Grid2_Iti_Width / 100
+        DataGridView2.Columns(3).Width = Grid2_Maxsize * Grid2_Sokudo_Width / 100
+        DataGridView2.Columns(4).Width = Grid2_Maxsize * Grid2_Kasokudo_Width / 100
+        DataGridView2.Columns(5).Width = Grid2_Maxsize * Grid2_Gensokudo_Width / 100
+        DataGridView2.Columns(6).Width = Grid2_Maxsize * Grid2_Tikara_Width / 100
 
 
         If COMSelect.Visible Then

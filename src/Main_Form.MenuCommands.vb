@@ -188,7 +188,7 @@ BTN_SET_ERR1:
         GRID_ALL_ENABLE(1, 1)
         GRID_ALL_ENABLE(0, 0)
         ' The COM_Hyouji text serves as the connection state. Only "Not connected" opens the port
-        ' selection and hides this form; otherwise command 400 is queued.
+        ' selection and hides this form; otherwise C_end is queued.
         If COM_Hyouji.Text = "Not connected" Then
 SS1:
             outou = 0
@@ -202,64 +202,64 @@ SS1:
             My.Application.DoEvents()
             Exit Sub
         End If
-        Button_Command = 400
+        Button_Command = C_end
         Exit Sub
     End Sub
     Private Sub I_PNT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PNT.Click, InitializePointToolStripMenuItem.Click
-        Button_Command = 24
+        Button_Command = C_PointInitialize
     End Sub
     Private Sub I_PRM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM.Click
-        Button_Command = 25
+        Button_Command = C_DefoltWrite
     End Sub
     Private Sub I_PRM_100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_100.Click
         ' These handlers set INIT_PRM_Menu, the parameter set to initialize with, before
-        ' requesting 26. Code 25 leaves INIT_PRM_Menu unchanged.
+        ' requesting C_DefoltWrite_Menu. C_DefoltWrite leaves INIT_PRM_Menu unchanged.
         INIT_PRM_Menu = 100
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_PRM_101_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_101.Click
         INIT_PRM_Menu = 101
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_PRM_110_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_110.Click
         INIT_PRM_Menu = 110
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_PRM_111_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_111.Click
         INIT_PRM_Menu = 111
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_PRM_120_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_120.Click
         INIT_PRM_Menu = 120
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_PRM_121_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_PRM_121.Click
         INIT_PRM_Menu = 121
-        Button_Command = 26
+        Button_Command = C_DefoltWrite_Menu
     End Sub
     Private Sub I_ERR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_ERR.Click, InitializeErrorHistoryToolStripMenuItem.Click
-        Button_Command = 14
+        Button_Command = C_RERRINIT
     End Sub
     Private Sub W_PNT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles W_PNT.Click, SendPointToolStripMenuItem.Click
-        Button_Command = 22
+        Button_Command = C_PointDataWrite
     End Sub
     Private Sub W_PRM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles W_PRM.Click, SendParameterToolStripMenuItem.Click
-        Button_Command = 23
+        Button_Command = C_ParameterDataWrite
     End Sub
     Private Sub PNT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PNT.Click, ReceivePointToolStripMenuItem.Click
-        Button_Command = 20
+        Button_Command = C_PointReceive
     End Sub
     Private Sub PRM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PRM.Click, ReceiveParameterToolStripMenuItem.Click
-        Button_Command = 21
+        Button_Command = C_ParameterReceive
     End Sub
     Private Sub R_ERR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R_ERR.Click, DisplayingErrorHistoryToolStripMenuItem.Click
-        Button_Command = 11
+        Button_Command = C_ErrorHistory
     End Sub
     Private Sub Ver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ver.Click, VerInformationToolStripMenuItem.Click
-        Button_Command = 10
+        Button_Command = C_VersionCheck
     End Sub
     Private Sub ORG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ORG.Click, ReturnToOriginToolStripMenuItem.Click
-        Button_Command = 0
+        Button_Command = C_Origin
     End Sub
     ''' <summary>
     ''' Stop sets no Button_Command. It only raises STOP_STANDBY and disables both stop controls.
@@ -270,10 +270,10 @@ SS1:
         STOP_STANDBY = True
     End Sub
     Private Sub MOVP0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MOVP0.Click, MoveToP0ToolStripMenuItem.Click
-        Button_Command = 1
+        Button_Command = C_HomeStay0
     End Sub
     Private Sub MOVP1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MOVP1.Click, MoveToP1ToolStripMenuItem.Click
-        Button_Command = 2
+        Button_Command = C_HomeStay1
     End Sub
     Private Sub Teach_Set_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Teach_Set.Click
         Dim Teach_Data As Single
@@ -329,9 +329,9 @@ SAIAKU:
                 Exit Sub
         End Select
         My.Application.DoEvents()
-        ' Code 400 is the same request COM_SETTEI_Click queues when connected. M_LOOP_1 runs it
+        ' C_end is the same request COM_SETTEI_Click queues when connected. M_LOOP_1 runs it
         ' before End stops the process at once.
-        Button_Command = 400
+        Button_Command = C_end
         M_LOOP_1()
         End
         Exit Sub
@@ -362,48 +362,49 @@ kaihei_ERR:
     End Sub
     ''' <summary>
     ''' Returns 0 for Yes and 1 for No. Each Button_Command code set in this form picks its prompt
-    ''' here. Codes 52 and 53 share the origin prompt with 0, and an unlisted code shows "????".
+    ''' here. Codes 52 and 53 share the origin prompt with C_Origin, and an unlisted code shows
+    ''' "????".
     ''' </summary>
     Private Function tuusin_kakunin(ByVal Command_data As Integer) As Integer
         Dim MESS_1, Title_1 As String
         Select Case Command_data
-            Case 0, 52, 53
+            Case C_Origin, 52, 53
                 MESS_1 = "Return to Origin?"
                 Title_1 = "Return to Origin"
-            Case 1
+            Case C_HomeStay0
                 MESS_1 = "Start moving to point P0?"
                 Title_1 = "Moving point"
-            Case 2
+            Case C_HomeStay1
                 MESS_1 = "Start moving to point P1?"
                 Title_1 = "Moving point"
-            Case 10
+            Case C_VersionCheck
                 MESS_1 = "Obtain Ver. information?"
                 Title_1 = "Ver. information"
-            Case 11
+            Case C_ErrorHistory
                 MESS_1 = "Obtain error history?"
                 Title_1 = "Error history"
-            Case 14
+            Case C_RERRINIT
                 MESS_1 = "Initialize error history?"
                 Title_1 = "Initialization of error history"
-            Case 20
+            Case C_PointReceive
                 MESS_1 = "Receive point data?"
                 Title_1 = "Receiving point data"
-            Case 21
+            Case C_ParameterReceive
                 MESS_1 = "Receive parameter data?"
                 Title_1 = "Receiving parameter data"
-            Case 22
+            Case C_PointDataWrite
                 MESS_1 = "Send point data?"
                 Title_1 = "Sending point data"
-            Case 23
+            Case C_ParameterDataWrite
                 MESS_1 = "Send parameter data?"
                 Title_1 = "Sending parameter data"
-            Case 24
+            Case C_PointInitialize
                 MESS_1 = "Initialize point data?"
                 Title_1 = "Initializing point data"
-            Case 25
+            Case C_DefoltWrite
                 MESS_1 = "Initialize parameter data?"
                 Title_1 = "Initializing parameter data"
-            Case 26
+            Case C_DefoltWrite_Menu
                 MESS_1 = "Initialize parameter data?"
                 Title_1 = "Initializing parameter data"
             Case 51
@@ -549,7 +550,7 @@ SAIAKU:
             Case MsgBoxResult.Cancel
                 Exit Sub
         End Select
-        ' End stops the process at once without raising FormClosing. The prompt and the 400
+        ' End stops the process at once without raising FormClosing. The prompt and the C_end
         ' request there therefore do not run on this path.
         My.Application.DoEvents()
         End

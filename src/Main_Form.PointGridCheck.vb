@@ -131,22 +131,22 @@ Err_Handler:
     End Function
 
     Private Sub POS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        データ.Button_Command = 90
+        データ.Button_Command = C_POS_Jyusin
     End Sub
 
     Private Sub DIO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        データ.Button_Command = 91
+        データ.Button_Command = C_IO_Jyusin
     End Sub
 
     Private Sub COMMAND_S_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMMAND_S.Click
 
-        データ.Button_Command = 100
+        データ.Button_Command = C_CheckSend_debug
     End Sub
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 
-        ' Only code 999 is replaced. Any other command value is left unchanged.
-        If データ.Button_Command = 999 Then
-            データ.Button_Command = 200
+        ' Only C_Busy_Get is replaced. Any other command value is left unchanged.
+        If データ.Button_Command = C_Busy_Get Then
+            データ.Button_Command = C_timer_start
 
         End If
     End Sub

@@ -144,7 +144,7 @@ Error_Handler:
                 End If
             Next
 
-            If Button_Command = 200 Then
+            If Button_Command = C_timer_start Then
 
             Else
 
@@ -232,7 +232,7 @@ Error_Handler:
                 End If
             Next
 
-            If Button_Command = 200 Then
+            If Button_Command = C_timer_start Then
 
             Else
 
@@ -319,8 +319,8 @@ Error_Handler:
                 End If
             Next
 
-            ' When Button_Command is 200, a pending stop request is not sent during polling.
-            If Button_Command = 200 Then
+            ' When Button_Command is C_timer_start, a pending stop request is not sent during polling.
+            If Button_Command = C_timer_start Then
 
             Else
 
