@@ -2,19 +2,19 @@ Partial Public Class Main_Form
     Inherits System.Windows.Forms.Form
 
     Private Sub M_LOOP_1()
-        Dim kaisuu As Integer
+        Dim Robo_No As Integer
 ERROR_RETURN:
         On Error GoTo ERROR_Happen
 
         Dim Busy_Judge As Integer
         Dim P_Address1 As Integer
         Dim P_Address2 As Integer
-        Dim PNO00 As String
+        Dim PRM_Value As String
         Dim Write_Grid_Data As String
 
         ' Runs until C_end leaves through Exit Do or a runtime error jumps to ERROR_Happen.
         Do While 1
-            Dim Retry_Counter As Integer = 0
+            Dim Confirm_Result As Integer = 0
             tuusin_error = False
             tuusin_stop = False
             ' Lets button handlers run and set Button_Command for this pass.
@@ -26,9 +26,9 @@ ERROR_RETURN:
 
             Select Case Button_Command
                 Case C_Origin
-                    Retry_Counter = tuusin_kakunin(Button_Command)
+                    Confirm_Result = tuusin_kakunin(Button_Command)
                     ' A return of 1 skips the command and goes straight to the common end steps.
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    If Confirm_Result = 1 Then GoTo Error_End
                     Bar_Start()
                     Application.DoEvents()
                     jusin_kaisuu_hyoujinashi_Saisyo()
@@ -40,8 +40,8 @@ ERROR_RETURN:
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_HomeStay0, C_HomeStay1
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     Bar_Start()
                     Application.DoEvents()
                     jusin_kaisuu_hyoujinashi_Saisyo()
@@ -58,24 +58,24 @@ ERROR_RETURN:
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_VersionCheck
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     jusin_kaisuu_hyoujinashi_Saisyo()
                     command_sousin("@?Ver")
                     jusin_kaisuu_hyouji(2, 8, "Displaying Ver. information", True)
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_ErrorHistory
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     jusin_kaisuu_hyoujinashi_Saisyo()
                     command_sousin("@RERR 0")
                     jusin_kaisuu_hyouji(1, 8, "Displaying error history", True)
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_RERRINIT
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     jusin_kaisuu_hyoujinashi_Saisyo()
                     command_sousin("@IERR")
                     jusin_kaisuu_hyouji(1, 8, "Initializing error history", True)
@@ -85,8 +85,8 @@ ERROR_RETURN:
                     ' In the first-transmit sequence this is skipped. The check and the robot No.
                     ' read are left to the other steps of that sequence.
                     If FirstTransmit.Visible = False Then
-                        Retry_Counter = tuusin_kakunin(Button_Command)
-                        If Retry_Counter = 1 Then GoTo Error_End
+                        Confirm_Result = tuusin_kakunin(Button_Command)
+                        If Confirm_Result = 1 Then GoTo Error_End
                         Bar_Start()
                         Application.DoEvents()
                         jusin_kaisuu_hyoujinashi_Saisyo()
@@ -126,8 +126,8 @@ ERROR_RETURN:
                     If FirstTransmit.Visible = False Then tuusin_Data_jusin(Button_Command)
                 Case C_ParameterReceive
                     If FirstTransmit.Visible = False Then
-                        Retry_Counter = tuusin_kakunin(Button_Command)
-                        If Retry_Counter = 1 Then GoTo Error_End
+                        Confirm_Result = tuusin_kakunin(Button_Command)
+                        If Confirm_Result = 1 Then GoTo Error_End
                         Bar_Start()
                         Application.DoEvents()
                         jusin_kaisuu_hyoujinashi_Saisyo()
@@ -165,9 +165,9 @@ ERROR_RETURN:
 Trans1_2_AddOff:
                         ' Parameter 0 (robot No.) selects the grid layout and becomes
                         ' INIT_PRM_Menu. A value that does not convert to Integer raises an error.
-                        kaisuu = DataGridView1.Item(1, 0).Value
-                        Parameter_Grid_First_Input(kaisuu, False, False)
-                        INIT_PRM_Menu = kaisuu
+                        Robo_No = DataGridView1.Item(1, 0).Value
+                        Parameter_Grid_First_Input(Robo_No, False, False)
+                        INIT_PRM_Menu = Robo_No
                         Call Paramerter_No_Change()
                         Bar_End()
                         If FirstTransmit.Visible = False Then tuusin_Data_jusin(Button_Command)
@@ -175,8 +175,8 @@ Trans1_2_AddOff:
 
                 Case C_PointDataWrite
                     On Error GoTo ERROR_Happen
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     Bar_Start()
                     Application.DoEvents()
                     jusin_kaisuu_hyoujinashi_Saisyo()
@@ -188,31 +188,31 @@ Trans1_2_AddOff:
                     Else
                         P_Address1 = 0
                         Do
-                            Dim Jusin_Point As String = ""
-                            Dim PNO As String
-                            Dim X_Pulse As String
-                            Dim Y_Pulse As String
-                            Dim Jog_DiaSpeed As String
-                            Dim Stop_Pulse As String
-                            Dim Gate_Run As String = 0
-                            Dim I_O_Setup As String
+                            Dim Write_Point_Data As String = ""
+                            Dim Point_Mode As String
+                            Dim Point_Position As String
+                            Dim Point_Deceleration As String
+                            Dim Point_Speed As String
+                            Dim Point_Acceleration As String
+                            Dim Point_Power As String = 0
+                            Dim Point_No As String
 
-                            I_O_Setup = DataGridView2.Item(0, P_Address1).FormattedValue
-                            PNO = DataGridView2.Item(1, P_Address1).FormattedValue
-                            X_Pulse = DataGridView2.Item(2, P_Address1).FormattedValue
-                            Jog_DiaSpeed = DataGridView2.Item(3, P_Address1).FormattedValue
-                            Stop_Pulse = DataGridView2.Item(4, P_Address1).FormattedValue
-                            Y_Pulse = DataGridView2.Item(5, P_Address1).FormattedValue
-                            Gate_Run = DataGridView2.Item(6, P_Address1).FormattedValue
+                            Point_No = DataGridView2.Item(0, P_Address1).FormattedValue
+                            Point_Mode = DataGridView2.Item(1, P_Address1).FormattedValue
+                            Point_Position = DataGridView2.Item(2, P_Address1).FormattedValue
+                            Point_Speed = DataGridView2.Item(3, P_Address1).FormattedValue
+                            Point_Acceleration = DataGridView2.Item(4, P_Address1).FormattedValue
+                            Point_Deceleration = DataGridView2.Item(5, P_Address1).FormattedValue
+                            Point_Power = DataGridView2.Item(6, P_Address1).FormattedValue
                             ' Built from columns 0 to 5 of the row. For example, the values 0, H,
                             ' 100, 50, 0, 200 and a column 6 of 1 give "@WPNT 0,H,100,50,0,200,1".
-                            ' Column 6 is appended only when PNO is "H".
-                            Jusin_Point = "@WPNT " & I_O_Setup & "," & PNO & "," & X_Pulse & "," & Jog_DiaSpeed & "," & Stop_Pulse & "," & Y_Pulse
-                            If PNO = "H" Then
-                                Jusin_Point = Jusin_Point & "," & Gate_Run
+                            ' Column 6 is appended only when Point_Mode is "H".
+                            Write_Point_Data = "@WPNT " & Point_No & "," & Point_Mode & "," & Point_Position & "," & Point_Speed & "," & Point_Acceleration & "," & Point_Deceleration
+                            If Point_Mode = "H" Then
+                                Write_Point_Data = Write_Point_Data & "," & Point_Power
                             End If
-                            command_sousin(Jusin_Point)
-                            ReceiveData.Text = Jusin_Point
+                            command_sousin(Write_Point_Data)
+                            ReceiveData.Text = Write_Point_Data
                             jusin_kaisuu_hyouji(1, 8, "", True)
                             If tuusin_error = True Then
                                 Bar_End()
@@ -226,8 +226,8 @@ Trans1_2_AddOff:
                     End If
 
                 Case C_ParameterDataWrite
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
 
                     jusin_kaisuu_hyoujinashi_Saisyo()
                     command_sousin("@RPRM 0")
@@ -254,33 +254,33 @@ Trans1_2_AddOff:
                     Loop Until P_Address2 > 50
 
                     If P_Address2 = 51 Then
-                        PNO00 = DataGridView1.Item(1, 5).Value
-                        If PNO00 = "**" Then GoTo Parameter_Write_Point_OK
+                        PRM_Value = DataGridView1.Item(1, 5).Value
+                        If PRM_Value = "**" Then GoTo Parameter_Write_Point_OK
                         ' Int rounds down before Abs. For example, "-120.7" becomes -121 and then
                         ' 121, which is over a limit of 100. Text that is not numeric raises an
                         ' error and ends in ERROR_Happen.
-                        Dim Current_Pulse As Integer = System.Math.Abs(Int(DataGridView1.Item(1, 5).Value))
-                        Dim Max_Pulse As Integer
+                        Dim Origin_Shift As Integer = System.Math.Abs(Int(DataGridView1.Item(1, 5).Value))
+                        Dim Max_Origin_Shift As Integer
                         Select Case Check_RoboNo
                             Case RoboNo_IBM2A5x10_018PS, RoboNo_IBM2A5x10
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_100
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_100
                             Case RoboNo_KURNA635D_028PS, RoboNo_KURNA635DS
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_101
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_101
                             Case RoboNo_FIRST1_CM50V
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_110
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_110
                             Case RoboNo_FIRST1_CM50V_D25, RoboNo_FIRST1_CM50V_D38
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_111
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_111
                             Case RoboNo_KURNA639_C01, RoboNo_KURNA639_C02, RoboNo_KURNA639_C03, RoboNo_KURNA639_C04, RoboNo_KURNA639CS
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_120
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_120
                             Case RoboNo_KURNA639SMT, RoboNo_KURNA639SMTS
-                                Max_Pulse = OriginShiftVolume_InputRange.Robo_No_121
+                                Max_Origin_Shift = OriginShiftVolume_InputRange.Robo_No_121
                             ' Robot numbers not listed get the smallest limit, 50.
                             Case Else
-                                Max_Pulse = 50
+                                Max_Origin_Shift = 50
                         End Select
                         ' The check runs before any @WPRM is sent, so a rejected value leaves the
                         ' unit unchanged.
-                        If Current_Pulse > Max_Pulse Then
+                        If Origin_Shift > Max_Origin_Shift Then
                             tuusin_NG_Data_sousin(Button_Command)
                             GoTo Error_End
                         End If
@@ -314,16 +314,16 @@ Parameter_Point_Write:
                         P_Address2 = 0
                         Do
                             If VersionData = StopSwitchFunction_And_OriginShift(P_Address2) Then
-                                kaisuu = DataGridView1.Item(1, 0).Value
-                                Parameter_Grid_First_Input(kaisuu, False, False)
+                                Robo_No = DataGridView1.Item(1, 0).Value
+                                Parameter_Grid_First_Input(Robo_No, False, False)
                                 Exit Do
                             End If
                             P_Address2 = P_Address2 + 1
                         Loop Until P_Address2 > 50
 
                         If P_Address2 = 51 Then
-                            PNO00 = DataGridView1.Item(1, P_Address1).Value
-                            If PNO00 = "**" Then
+                            PRM_Value = DataGridView1.Item(1, P_Address1).Value
+                            If PRM_Value = "**" Then
                                 SelectPRM = DataGridView1.Item(0, P_Address1).Value
                                 command_sousin("@RPRM" & DataGridView1.Item(0, P_Address1).Value)
                                 jusin_kaisuu_hyouji(2, 8, "Displaying parameter", True)
@@ -332,8 +332,8 @@ Parameter_Point_Write:
                                     tuusin_NG_Data_sousin(Button_Command)
                                     GoTo Error_End
                                 End If
-                                kaisuu = DataGridView1.Item(1, 0).Value
-                                Parameter_Grid_First_Input(kaisuu, False, False)
+                                Robo_No = DataGridView1.Item(1, 0).Value
+                                Parameter_Grid_First_Input(Robo_No, False, False)
                             Else
                                 Write_Grid_Data = "@WPRM " & DataGridView1.Item(0, P_Address1).Value & "," & DataGridView1.Item(1, P_Address1).Value
                                 command_sousin(Write_Grid_Data)
@@ -355,8 +355,8 @@ Parameter_Write_OK:
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_PointInitialize
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
 
                     Bar_Start()
                     Application.DoEvents()
@@ -370,8 +370,8 @@ Parameter_Write_OK:
                     tuusin_Data_jusin(Button_Command)
 
                 Case C_DefoltWrite, C_DefoltWrite_Menu
-                    Retry_Counter = tuusin_kakunin(Button_Command)
-                    If Retry_Counter = 1 Then GoTo Error_End
+                    Confirm_Result = tuusin_kakunin(Button_Command)
+                    If Confirm_Result = 1 Then GoTo Error_End
                     Bar_Start()
                     Application.DoEvents()
                     command_sousin("@?Ver")
@@ -386,16 +386,16 @@ Parameter_Write_OK:
                         Case C_DefoltWrite
                             ' The first three characters are the robot number. For example, "100:
                             ' IBM2A5x10" gives 100.
-                            kaisuu = Mid(PRM0_Text.Text, 1, 3)
+                            Robo_No = Mid(PRM0_Text.Text, 1, 3)
                         Case C_DefoltWrite_Menu
-                            kaisuu = INIT_PRM_Menu
+                            Robo_No = INIT_PRM_Menu
                     End Select
                     jusin_kaisuu_hyoujinashi_Saisyo()
-                    command_sousin("@IPRM " & kaisuu)
+                    command_sousin("@IPRM " & Robo_No)
 
                     cont_ter = 0
                     jusin_kaisuu_hyouji(1, 30, "", True)
-                    Parameter_Grid_First_Input(kaisuu, True, False)
+                    Parameter_Grid_First_Input(Robo_No, True, False)
                     P_Address1 = 0
                     Do
                         ' Copies column 4 into column 1 for rows 0 to 15, after the grid is
@@ -420,8 +420,8 @@ Parameter_Write_OK:
                         If H_ORG = 0 Then
                             Kai.Enabled = False
                             Hei.Enabled = False
-                            Retry_Counter = tuusin_kakunin(Button_Command)
-                            If Retry_Counter = 1 Then
+                            Confirm_Result = tuusin_kakunin(Button_Command)
+                            If Confirm_Result = 1 Then
                                 Teach_End = True
                                 Application.DoEvents()
                             Else

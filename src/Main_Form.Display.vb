@@ -363,8 +363,8 @@ Err_Click:
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim yyy As Integer
-        Dim xxx As Integer
+        Dim Row_No As Integer
+        Dim Col_No As Integer
 
         ' HasMorePages is never set, so each print job yields one page; page chooses which grid is
         ' drawn.
@@ -372,55 +372,55 @@ Err_Click:
 
             Case 0   'Grid2
 
-                For xxx = 0 To 5
-                    Select Case xxx
+                For Col_No = 0 To 5
+                    Select Case Col_No
 
                         Case 0 To 4
-                            e.Graphics.DrawString(DataGridView2.Columns(xxx).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90, e.MarginBounds.Top)
+                            e.Graphics.DrawString(DataGridView2.Columns(Col_No).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90, e.MarginBounds.Top)
 
                         Case 5
 
                             ' Column 5 is shifted 30 units further right than the even 90-unit
                             ' spacing.
-                            e.Graphics.DrawString(DataGridView2.Columns(xxx).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90 + 30, e.MarginBounds.Top)
+                            e.Graphics.DrawString(DataGridView2.Columns(Col_No).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90 + 30, e.MarginBounds.Top)
 
                     End Select
-                Next xxx
+                Next Col_No
 
-                For xxx = 0 To 5
+                For Col_No = 0 To 5
                     ' Requires DataGridView2 to have at least 64 rows; each row sits 15 units
                     ' lower than the last, so row 63 is drawn at Top + 960.
-                    For yyy = 0 To 63
-                        Select Case xxx
+                    For Row_No = 0 To 63
+                        Select Case Col_No
                             Case 0 To 4
-                                e.Graphics.DrawString(DataGridView2(xxx, yyy).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90, e.MarginBounds.Top + (yyy + 1) * 15)
+                                e.Graphics.DrawString(DataGridView2(Col_No, Row_No).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90, e.MarginBounds.Top + (Row_No + 1) * 15)
 
                             Case 5
-                                e.Graphics.DrawString(DataGridView2(xxx, yyy).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90 + 30, e.MarginBounds.Top + (yyy + 1) * 15)
+                                e.Graphics.DrawString(DataGridView2(Col_No, Row_No).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90 + 30, e.MarginBounds.Top + (Row_No + 1) * 15)
                         End Select
-                    Next yyy
-                Next xxx
+                    Next Row_No
+                Next Col_No
 
             Case 1  'Grid1
 
                 ' Three headers are drawn, but only columns 0 and 1 get cell values below.
-                For xxx = 0 To 2
+                For Col_No = 0 To 2
 
-                    e.Graphics.DrawString(DataGridView1.Columns(xxx).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90, e.MarginBounds.Top)
+                    e.Graphics.DrawString(DataGridView1.Columns(Col_No).HeaderText, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90, e.MarginBounds.Top)
 
 
-                Next xxx
+                Next Col_No
 
-                For xxx = 0 To 1
+                For Col_No = 0 To 1
 
                     ' Reads rows 0 to 22, so DataGridView1 must have at least 23 rows.
-                    For yyy = 0 To 22
+                    For Row_No = 0 To 22
 
-                        e.Graphics.DrawString(DataGridView1(xxx, yyy).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + xxx * 90, e.MarginBounds.Top + (yyy + 1) * 15)
+                        e.Graphics.DrawString(DataGridView1(Col_No, Row_No).Value, New Font("Arial", 9), Brushes.Black, e.MarginBounds.Left + Col_No * 90, e.MarginBounds.Top + (Row_No + 1) * 15)
 
-                    Next yyy
+                    Next Row_No
 
-                Next xxx
+                Next Col_No
 
         End Select
 

@@ -15,24 +15,24 @@ Partial Public Class Main_Form
         Dim itr As Integer
 
         Dim Grid_Data As String
-        Dim okx As String
+        Dim Mode_Data As String
 
         iti = DataGridView2.CurrentCellAddress.X
         itr = DataGridView2.CurrentCellAddress.Y
 
         Grid_Data = DataGridView2.Item(iti, itr).FormattedValue
-        okx = DataGridView2.Item(1, itr).FormattedValue
+        Mode_Data = DataGridView2.Item(1, itr).FormattedValue
         ' The row index is stored as text, so row 3 becomes "3".
         Pnt_Grid = DataGridView2.CurrentCellAddress.Y
 
-        Dim Length_Check_Err As Integer
+        Dim Check_Result As Integer
 
         ' Nothing is checked until column 1 of the row holds a mode and the current cell holds
         ' text.
-        If okx <> "" And Grid_Data <> "" Then
-            Length_Check_Err = Grid2_Check(okx, iti, Grid_Data)
+        If Mode_Data <> "" And Grid_Data <> "" Then
+            Check_Result = Grid2_Check(Mode_Data, iti, Grid_Data)
 
-            If Length_Check_Err = 1 Then
+            If Check_Result = 1 Then
                 ' The reset value depends on the column only, not on the mode, so an "H" entry in
                 ' column 4 also goes back to "100".
                 Select Case iti

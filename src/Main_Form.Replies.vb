@@ -534,7 +534,7 @@ Partial Public Class Main_Form
     End Function
 
 
-    Private Sub 連続運転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContinuousOperationToolStripMenuItem.Click
+    Private Sub ContinuousOperationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContinuousOperationToolStripMenuItem.Click
 
         ' Timer3 is stopped before the form is hidden so its ticks do not run while
         ' ContinuousOperation is in use.
