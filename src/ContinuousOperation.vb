@@ -143,7 +143,6 @@ Err_Handler:
 
         ' kaisuu is the number of reads. Each read is shown as a fixed 26 bytes, RendData(0) to
         ' (25), whatever count command_jusin received.
-        Dim jushin_total As Integer                                                         'jushin_totalは応答文字数
         Dim jusin_kaisuu_param As Integer
         Dim jusin As Integer
 
@@ -235,7 +234,6 @@ Err_Handler:
         ' first nonzero BytesToRead.
         Dim jushin_total As Integer                                                         'jushin_totalは応答文字数
         Dim jusin As Integer
-        Dim command(0 To 64) As Char                                                         '受信したコマンドを格納する変数
         Dim tuusinn As Integer                                                              '通信回数カウンタ
 
         On Error GoTo Err_Handler

@@ -36,7 +36,6 @@ Partial Public Class Main_Form
         Dim CurCell As Point
         CurCell = DataGridView2.CurrentCellAddress
         ka_no = CurCell.X
-        CurCell = DataGridView2.CurrentCellAddress
         hyou_no_w = CurCell.Y
 
         Select Case ka_no
@@ -121,7 +120,6 @@ Err_Click:
         CurCell = DataGridView1.CurrentCellAddress
 
         ka_no = CurCell.X
-        CurCell = DataGridView1.CurrentCellAddress
         hyou_no = CurCell.Y
 
         ' Column 1 is re-normalised whichever column was edited: cut to six characters here, then
@@ -185,8 +183,6 @@ Err_Click:
                 PRM0_Text.Text = "100: IBM2A5x10"
 
         End Select
-
-        Dim LOOPA As Integer
 
     End Sub
 

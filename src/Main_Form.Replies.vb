@@ -10,8 +10,7 @@ Partial Public Class Main_Form
         Dim sisuu, index As Integer
         Dim cr As Byte
         Dim RendData_chr As String
-        Dim buf(5) As Char
-        Dim i, BASE_Data, SPEED_Data, ACC_Data, DEC_Data As Integer
+        Dim i As Integer
 
         For i = 1 To kaisuu
             RendData_chr = ""
@@ -196,7 +195,7 @@ Partial Public Class Main_Form
                             For index = 5 To 9
                                 My.Application.DoEvents()
                                 Select Case Mid(RendData_chr, index, 1)
-                                    Case CStr(0)
+                                    Case "0"
                                         Select Case index - 5
                                             Case 0
                                                 O_STAY1.BackColor = Color.Silver
@@ -207,7 +206,7 @@ Partial Public Class Main_Form
                                             Case 3
                                                 O_READY.BackColor = Color.Silver
                                         End Select
-                                    Case CStr(1)
+                                    Case "1"
                                         Select Case index - 5
                                             Case 0
                                                 O_STAY1.BackColor = Color.Red
@@ -244,7 +243,7 @@ Partial Public Class Main_Form
                             For index = 4 To 12
                                 My.Application.DoEvents()
                                 Select Case Mid(RendData_chr, index, 1)
-                                    Case CStr(0)
+                                    Case "0"
                                         Select Case index - 4
                                             Case 0
                                                 II_ORG.BackColor = Color.Silver
@@ -255,7 +254,7 @@ Partial Public Class Main_Form
                                             Case 3
                                                 I_GO1.BackColor = Color.Silver
                                         End Select
-                                    Case CStr(1)
+                                    Case "1"
                                         Select Case index - 4
                                             Case 0
                                                 II_ORG.BackColor = Color.Red
@@ -487,8 +486,8 @@ Partial Public Class Main_Form
     ''' throws.
     ''' </summary>
     Private Function PNT_Grid_hyouji(ByVal kaisuu As Integer, ByVal end_data As Byte, ByVal RendData_chr As String) As Byte
-        Dim index, spc_kaisuu, spc_index, coma_index, Coma_time As Integer
-        Dim RendData_chr_spc_buf, RendData_chr_coma_buf As String
+        Dim index, coma_index As Integer
+        Dim RendData_chr_spc_buf As String
         Dim Dec_Data As Integer
         RendData_chr_spc_buf = RendData_chr
 

@@ -117,7 +117,7 @@ Error_Handler:
     Private Sub command_jusin_debug(ByVal tuusin_kaisuu As Integer, ByVal hensinmati As Boolean)
         ' Same polling as command_jusin, but SendData(3) is not set. The poll carries whatever the
         ' last frame left there.
-        Dim i As Integer, j As Integer, num_c(64) As Char
+        Dim i As Integer, j As Integer
         On Error GoTo Error_Handler
         Stop_Command = False
 
@@ -126,7 +126,7 @@ Error_Handler:
         For j = 0 To tuusin_kaisuu
 
             Timer1.Enabled = True
-            SendData(4) = CByte(&H1)
+            SendData(4) = &H1
             SendData(5) = CByte(Asc("#"))
             SendData(6) = 64
             SendData(7) = 64
@@ -204,7 +204,7 @@ Error_Handler:
     ''' Only outou reports the result.
     ''' </summary>
     Private Sub command_jusin_nashi(ByVal tuusin_kaisuu As Integer)
-        Dim i As Integer, j As Integer, num_c(64) As Char
+        Dim i As Integer, j As Integer
         On Error GoTo Error_Handler
         Stop_Command = False
 
@@ -214,7 +214,7 @@ Error_Handler:
 
             Timer1.Enabled = True
             SendData(3) = CByte(cont_ter)
-            SendData(4) = CByte(&H1)
+            SendData(4) = &H1
             SendData(5) = CByte(Asc("#"))
             SendData(6) = 64
             SendData(7) = 64
@@ -286,7 +286,7 @@ Error_Handler:
     ''' result to the caller.
     ''' </summary>
     Private Sub command_jusin(ByVal tuusin_kaisuu As Integer, ByVal hensinmati As Boolean)
-        Dim i As Integer, j As Integer, num_c(64) As Char
+        Dim i As Integer, j As Integer
         On Error GoTo Error_Handler
         Stop_Command = False
         Receive_Data = ""
@@ -300,7 +300,7 @@ Error_Handler:
             ' with two bytes of 64. Bytes 0 to 2 are sent as they already stand, so indexes 0 to 7
             ' go out.
             SendData(3) = CByte(cont_ter)
-            SendData(4) = CByte(&H1)
+            SendData(4) = &H1
             SendData(5) = CByte(Asc("#"))
             SendData(6) = 64
             SendData(7) = 64
