@@ -186,7 +186,7 @@ Friend Class App
     ''' would run their FormClosing, which asks to save and then ends the whole process.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' A connected program leaves its loop through code 400, the COM setup request.
+        ' A connected program leaves its loop through C_end, the COM setup request.
         If Run(Function() Forms.COMSelect.SerialPort1.IsOpen) Then
             Run(Sub() M2A_T1.データ.Button_Command = M2A_T1.定数.C_end)
             WaitFor(Function()

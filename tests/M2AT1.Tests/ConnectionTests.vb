@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-''' <summary>Jobs 1, 2 and 5 with the controller's stand-in on COM1.</summary>
+''' <summary>Start, connection and the status poll, with the controller's stand-in on COM1.</summary>
 Public Class ConnectionTests
 
     <Fact>

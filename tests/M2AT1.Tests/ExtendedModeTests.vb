@@ -1,4 +1,4 @@
-''' <summary>Jobs 22, 26, 27 and 28: closing, continuous operation, free command and COM setup.</summary>
+''' <summary>Closing, continuous operation, free command and COM setup.</summary>
 Public Class ExtendedModeTests
 
     ''' <summary>Port window with Shift+Ctrl on OK, then COM1.</summary>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 19 to 21: New, Save and Open, offline.</summary>
+''' <summary>New, Save and Open, offline.</summary>
 Public Class FileTests
 
     Friend Shared Function Folder() As String

@@ -1,4 +1,4 @@
-''' <summary>Jobs 23 to 25: editing the parameter grid, the point grid and the model combo.</summary>
+''' <summary>Editing the parameter grid, the point grid and the model combo.</summary>
 Public Class GridTests
 
     ''' <summary>Types a value into a cell and leaves it, as the user does.</summary>

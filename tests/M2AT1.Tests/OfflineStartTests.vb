@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-''' <summary>Jobs 1, 3 and 4 with no unit on any port.</summary>
+''' <summary>Start, offline work and the extended mode, with no unit on any port.</summary>
 Public Class OfflineStartTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 6 to 18: the unit commands from the main window, with the stand-in on COM1.</summary>
+''' <summary>The unit commands from the main window, with the stand-in on COM1.</summary>
 Public Class UnitCommandTests
 
     Private Shared ReadOnly Points As Func(Of DataGridView) = Function() App.Forms.Main_Form.DataGridView2
